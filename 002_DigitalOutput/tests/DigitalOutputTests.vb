@@ -1,0 +1,29 @@
+' Drives the DigitalOutput form as its user does: type a resource name, click Initialize, then Write Word.
+Public Class DigitalOutputTests
+    Implements IDisposable
+
+    Private ReadOnly user As New FormDriver(New Global.DigitalOutput.DigitalOutput)
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        user.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub InitializeOnWellFormedResourceNameEnablesWriteWord()
+        Assert.Equal(0, user.Initialize("GPIB0::7::INSTR"))
+        Assert.True(user.Find(Of Button)("writeButton").Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub WriteWordListsTheWordReadBack()
+        user.Initialize("GPIB0::7::INSTR")
+        Assert.Equal(0, user.Click("writeButton"))
+        Assert.Equal({"Output Channel1:  255"}, user.Find(Of ListBox)("resultBox").Items.Cast(Of String)())
+    End Sub
+
+    <Fact>
+    Public Sub InitializeOnEmptyResourceNameShowsErrorBoxAndLeavesWriteWordDisabled()
+        Assert.Equal(1, user.Initialize(""))
+        Assert.False(user.Find(Of Button)("writeButton").Enabled)
+    End Sub
+End Class
