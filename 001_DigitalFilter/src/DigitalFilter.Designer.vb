@@ -8,12 +8,13 @@ Partial Class DigitalFilter
 	Friend WithEvents dioStr As System.Windows.Forms.TextBox
 	Friend WithEvents label1 As System.Windows.Forms.Label
 
-	'Form overrides dispose to clean up the component list.
+	'Form overrides dispose to clean up the component list and close the driver session.
 	Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
 		If disposing Then
 			If Not (components Is Nothing) Then
 				components.Dispose()
 			End If
+			If Not agilentU2121 Is Nothing AndAlso agilentU2121.Initialized Then agilentU2121.Close()
 		End If
 		MyBase.Dispose(disposing)
 	End Sub

@@ -32,6 +32,7 @@ Public Class DigitalFilter
 	Private Sub initButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles initButton.Click
 		On Error GoTo Failure
 
+		If Not agilentU2121 Is Nothing AndAlso agilentU2121.Initialized Then agilentU2121.Close()
 		agilentU2121 = New AgilentU2121Class
 		agilentU2121.Initialize(dioStr.Text, True, True, "")
 		' Reached only when Initialize raises no error, so a failed open leaves the filter

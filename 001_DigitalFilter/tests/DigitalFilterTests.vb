@@ -1,5 +1,4 @@
 ' Drives the DigitalFilter form as its user does: type a resource name, click Initialize, then Set Filter.
-Imports System.Reflection
 Imports Agilent.AgilentU2121.Interop
 
 Public Class DigitalFilterTests
@@ -21,7 +20,7 @@ Public Class DigitalFilterTests
     Public Sub SetFilterEnablesTheFilterWithIntervalOne()
         user.Initialize("USB0::2391::5912::MY49110012::INSTR")
         Assert.Equal(0, user.Click("filterButton"))
-        Dim driver = CType(GetType(Global.DigitalFilter.DigitalFilter).GetField("agilentU2121", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(user.Form), AgilentU2121Class)
+        Dim driver = user.Field(Of AgilentU2121Class)("agilentU2121")
         Assert.Equal(1.0, driver.DigitalFilter.Interval)
         Assert.True(driver.DigitalFilter.Enabled)
     End Sub
@@ -30,5 +29,16 @@ Public Class DigitalFilterTests
     Public Sub InitializeOnEmptyResourceNameShowsErrorBoxAndLeavesSetFilterDisabled()
         Assert.Equal(1, user.Initialize(""))
         Assert.False(user.Find(Of Button)("filterButton").Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub InitializeAgainAndClosingTheFormEachCloseTheOpenSession()
+        user.Initialize("USB0::2391::5912::MY49110012::INSTR")
+        Dim first = user.Field(Of AgilentU2121Class)("agilentU2121")
+        user.Initialize("USB0::2391::5912::MY49110012::INSTR")
+        Assert.False(first.Initialized)
+        Dim second = user.Field(Of AgilentU2121Class)("agilentU2121")
+        user.Form.Close()
+        Assert.False(second.Initialized)
     End Sub
 End Class

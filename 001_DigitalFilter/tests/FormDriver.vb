@@ -32,6 +32,11 @@ Public Class FormDriver
         Return errorBoxes
     End Function
 
+    ' Reads one of the form's private fields, such as the driver session it holds.
+    Public Function Field(Of T)(name As String) As T
+        Return CType(Form.GetType().GetField(name, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(Form), T)
+    End Function
+
     ' Types the resource name and clicks Initialize; returns how many error boxes it opened.
     Public Function Initialize(resourceName As String) As Integer
         Find(Of TextBox)("dioStr").Text = resourceName

@@ -25,6 +25,7 @@ Partial Public Class DigitalOutput
 
     Private Sub initButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles initButton.Click
         On Error GoTo L0
+        If Not agilentU2121 Is Nothing AndAlso agilentU2121.Initialized Then agilentU2121.Close()
         agilentU2121 = New AgilentU2121Class
         agilentU2121.Initialize(dioStr.Text, True, True, "")
         ' The write button is enabled only here, after Initialize succeeds, so the write handler

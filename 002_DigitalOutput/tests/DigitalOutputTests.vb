@@ -1,4 +1,6 @@
 ' Drives the DigitalOutput form as its user does: type a resource name, click Initialize, then Write Word.
+Imports Agilent.AgilentU2121.Interop
+
 Public Class DigitalOutputTests
     Implements IDisposable
 
@@ -25,5 +27,16 @@ Public Class DigitalOutputTests
     Public Sub InitializeOnEmptyResourceNameShowsErrorBoxAndLeavesWriteWordDisabled()
         Assert.Equal(1, user.Initialize(""))
         Assert.False(user.Find(Of Button)("writeButton").Enabled)
+    End Sub
+
+    <Fact>
+    Public Sub InitializeAgainAndClosingTheFormEachCloseTheOpenSession()
+        user.Initialize("GPIB0::7::INSTR")
+        Dim first = user.Field(Of AgilentU2121Class)("agilentU2121")
+        user.Initialize("GPIB0::7::INSTR")
+        Assert.False(first.Initialized)
+        Dim second = user.Field(Of AgilentU2121Class)("agilentU2121")
+        user.Form.Close()
+        Assert.False(second.Initialized)
     End Sub
 End Class
