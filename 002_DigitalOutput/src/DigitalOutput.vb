@@ -24,7 +24,7 @@ Partial Public Class DigitalOutput
     End Sub
 
     Private Sub initButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles initButton.Click
-        On Error GoTo L0
+        On Error GoTo Failure
         If Not agilentU2121 Is Nothing AndAlso agilentU2121.Initialized Then agilentU2121.Close()
         agilentU2121 = New AgilentU2121Class
         agilentU2121.Initialize(dioStr.Text, True, True, "")
@@ -32,12 +32,12 @@ Partial Public Class DigitalOutput
         ' cannot run before a session object exists.
         writeButton.Enabled = True
         Exit Sub
-L0:
+Failure:
         MsgBox("Open failed on " & dioStr.Text & " " & Err.Description, , "Error")
     End Sub
 
     Private Sub writeButton_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles writeButton.Click
-        On Error GoTo L0
+        On Error GoTo Failure
         With agilentU2121.OutputChannels("OutputChannel1")
             .WriteWord(255)
             Dim result As Integer
@@ -45,7 +45,7 @@ L0:
             resultBox.Items.Add("Output Channel1: " & Str(result))
         End With
         Exit Sub
-L0:
+Failure:
         MsgBox("Fail to write word for Output Channel 1. " & Err.Description, , "Error")
     End Sub
 End Class
